@@ -25,7 +25,7 @@ Partial Public Class frmNav
             ' the serial ports.
             dirs = Directory.GetFiles(NMEA.StorageCardName, "*.nmea")
             For Each d In dirs
-                Me.cbPorts.Items.Add(d.Substring(d.LastIndexOf("\") + 1))
+                Me.cbPorts.Items.Add(Path.GetFileName(d))
             Next d
         Catch ex As Exception
             'ignore if no files found
@@ -84,12 +84,12 @@ Partial Public Class frmNav
         'do additional scaling for large displays
         If Me.Height >= 640 Then
             ' Larger fonts on tall screens, since RescaleControl never enlarges fonts.
-            Me.lblXTE.Font = New Drawing.Font("Tahoma", 21, 0)
-            Me.lblTTG.Font = New Drawing.Font("Tahoma", 21, 0)
-            Me.lblVMG.Font = New Drawing.Font("Tahoma", 21, 0)
-            Me.txtNMEA.Font = New Drawing.Font("Tahoma", 5, 0)
+            Me.lblXTE.Font = New Drawing.Font("Tahoma", 21, FontStyle.Regular)
+            Me.lblTTG.Font = New Drawing.Font("Tahoma", 21, FontStyle.Regular)
+            Me.lblVMG.Font = New Drawing.Font("Tahoma", 21, FontStyle.Regular)
+            Me.txtNMEA.Font = New Drawing.Font("Tahoma", 5, FontStyle.Regular)
         Else
-            Me.txtNMEA.Font = New Drawing.Font("Tahoma", 7, 0)
+            Me.txtNMEA.Font = New Drawing.Font("Tahoma", 7, FontStyle.Regular)
         End If
         If Me.Width = 240 Then
         End If
@@ -109,7 +109,7 @@ Partial Public Class frmNav
         Dim ctrl As Control = rsc
         If TypeOf rsc Is Label And HeightRatio < 1 Then
             ' Fonts only shrink, never grow, and Int truncates: 10pt at ratio 0.85 becomes 8pt.
-            ctrl.Font = New Drawing.Font("Tahoma", Int(ctrl.Font.Size * HeightRatio), 0)
+            ctrl.Font = New Drawing.Font("Tahoma", Int(ctrl.Font.Size * HeightRatio), FontStyle.Regular)
         End If
         ctrl.Height = ctrl.Height * HeightRatio
         ctrl.Top = ctrl.Top * HeightRatio
@@ -141,7 +141,7 @@ Partial Public Class frmNav
         Try
             ' The settings file sits beside the executable, with ".exe" replaced by ".ini"
             ' wherever it occurs in the path.
-            Dim f As StreamReader = New StreamReader(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase.Replace(".exe", ".ini"))
+            Dim f As StreamReader = New StreamReader(System.Reflection.Assembly.GetExecutingAssembly().Location.Replace(".exe", ".ini"))
             Dim line As String
             Dim spt() As String
             While Not f.EndOfStream
@@ -197,7 +197,7 @@ Partial Public Class frmNav
     End Sub
 
     Private Sub PrefSave()
-        Dim f As StreamWriter = New StreamWriter(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase.Replace(".exe", ".ini"))
+        Dim f As StreamWriter = New StreamWriter(System.Reflection.Assembly.GetExecutingAssembly().Location.Replace(".exe", ".ini"))
         f.WriteLine("port=" & Me.cbPorts.SelectedItem)
         ' Units below 1.1 are written as "nm/kts", which PrefLoad reads back as the nautical
         ' default.

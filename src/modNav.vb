@@ -89,6 +89,14 @@ Module modNav
 #End Region
 
 
+    Public Sub AppInit()
+        NMEA.Stream = ""
+        NMEA.dLatitude = ""
+        NMEA.dLongitude = ""
+        Trip.SoundOn = True
+        TripNew()
+    End Sub
+
     Public Sub AppQuit()
         NmeaDisconnect()
     End Sub
@@ -195,6 +203,44 @@ Module modNav
         Waypoint(0).Chart = ""
         Waypoint(0).Nr = ""
         TripInit()
+    End Sub
+
+    ''' <summary>
+    ''' Restarts the trip at the current position, which is leg 0 in slot 0 of Waypoint. TrackDTG of a
+    ''' plan entry is the distance along the track from it to the last waypoint; leg 0 counts only
+    ''' once the current position is known.
+    ''' </summary>
+    Sub TripInit()
+        Dim i As Integer
+        Trip.StartTime = NMEA.dtTime
+        If NMEA.OK Then
+            Waypoint(0).dLatitude = NMEA.dLatitude
+            Waypoint(0).dLongitude = NMEA.dLongitude
+        Else
+            Waypoint(0).dLatitude = ""
+            Waypoint(0).dLongitude = ""
+        End If
+        Waypoint(0).rLatitude = NMEA.rLatitude
+        Waypoint(0).rLongitude = NMEA.rLongitude
+        TripPlan(0).WpIndex = 0
+        Trip.CurWP = 1
+        Trip.Ended = 0
+
+        TripPlan(Trip.Waypoints).TrackDTG = 0
+        For i = Trip.Waypoints - 1 To 0 Step -1
+            TripPlan(i).TrackDTG = TripPlan(i + 1).TrackDTG
+            If i > 0 Or Waypoint(0).dLatitude <> "" Then
+                TripPlan(i).TrackDTG += WaypointDistance(TripPlan(i).WpIndex, TripPlan(i + 1).WpIndex)
+            End If
+        Next
+        Trip.TotalMiles = TripPlan(0).TrackDTG
+
+        Trip.MilesDone = 0
+        Trip.TimeDone = TimeSpan.Zero
+        Trip.DTG = Trip.TotalMiles
+        Trip.TTG = TimeSpan.Zero
+        Trip.ETA = Trip.StartTime
+        WaypointPass()
     End Sub
 
     Sub TripCalculate()
@@ -307,6 +353,44 @@ Module modNav
         End If
 
     End Sub
+
+    Private Sub WaypointCalcCurrent()
+        ' The current waypoint is the aim of WaypointCalcAim.
+        Trip.AimWpIndex = TripPlan(Trip.CurWP).WpIndex
+        WaypointCalcAim()
+        Trip.rCurWpCTS = Trip.rAimCTS
+        Trip.CurWpDTG = Trip.AimDTG
+        ' Negative when the waypoint lies left of the leg's course.
+        Trip.CurWpXTE = Trip.CurWpDTG * Math.Sin(Trip.rCurWpCTS - Trip.rCurTrackCTS)
+        Trip.CurWpVMG = NMEA.dSpeedAvg * Math.Cos(NMEA.rCourseAvg - Trip.rCurWpCTS)
+        Trip.CurWpTTG = TimeToGo(Trip.CurWpDTG, Trip.CurWpVMG)
+    End Sub
+
+    ''' <summary>
+    ''' The figures stop at the end of the trip, where WaypointPass has set the arrival time.
+    ''' </summary>
+    Private Sub TripCalcSPDoneToGo()
+        If Not Trip.Ended Then
+            Trip.DTG = Trip.CurWpDTG + TripPlan(Trip.CurWP).TrackDTG
+            Trip.MilesDone = Trip.TotalMiles - TripPlan(Trip.CurWP - 1).TrackDTG + Trip.rPrevWpDTG
+            Trip.TimeDone = NMEA.dtTime - Trip.StartTime
+            Trip.TTG = TimeToGo(Trip.DTG, NMEA.dSpeedAvg)
+            Trip.ETA = NMEA.dtTime + Trip.TTG
+        End If
+    End Sub
+
+    ' Zero when not closing in, or when it would take 999 hours or more.
+    Private Function TimeToGo(ByVal sMiles As Single, ByVal sKnots As Single) As TimeSpan
+        If sKnots > 0 AndAlso sMiles / sKnots < 999 Then Return TimeSpan.FromHours(sMiles / sKnots)
+        Return TimeSpan.Zero
+    End Function
+
+    Private Function WaypointDistance(ByVal iFrom As Integer, ByVal iTo As Integer) As Single
+        Dim dMLat As Double = (Waypoint(iTo).rLatitude + Waypoint(iFrom).rLatitude) / 2
+        Dim dDLat As Double = Waypoint(iTo).rLatitude - Waypoint(iFrom).rLatitude
+        Dim dDLong As Double = (Waypoint(iTo).rLongitude - Waypoint(iFrom).rLongitude) * Math.Cos(dMLat)
+        Return Math.Sqrt((dDLat * RAD60) ^ 2 + (dDLong * RAD60) ^ 2)
+    End Function
 
     Private Sub WaypointCalcPrev()
         Dim dMLat, dDLat, dDLong As Double

@@ -152,11 +152,7 @@ Module modNmea
             System.Threading.Thread.Sleep(10000)
 
 
-            spPort = New System.IO.Ports.SerialPort
-            spPort.PortName = sPort
-            spPort.ReadTimeout = 500
-            spPort.WriteTimeout = 100
-            spPort.BaudRate = 57600
+            spPort = NmeaNewPort(sPort)
             Try
                 ' An open failure is swallowed here. NmeaRead checks IsOpen afterwards and drops
                 ' the connection if the port is still closed.
@@ -168,6 +164,41 @@ Module modNmea
         End If
         CursorWait(False)
     End Sub
+    Private Function NmeaNewPort(ByVal sPort As String) As System.IO.Ports.SerialPort
+        NmeaNewPort = New System.IO.Ports.SerialPort
+        NmeaNewPort.PortName = sPort
+        NmeaNewPort.ReadTimeout = 500
+        NmeaNewPort.WriteTimeout = 100
+        NmeaNewPort.BaudRate = 57600
+    End Function
+
+    '-----------------------------------------------------------------------------
+    ' Connect to the source chosen in cbPorts: a recording on the storage card is replayed by
+    ' the display timer, one fix per tick; a serial port is read on readThread.
+    Public Sub NmeaConnect()
+        If SIMULATE Then
+            Try
+                srNmeaSim = File.OpenText(NMEA.StorageCardName + "\" + NMEA.Source.Trim())
+                NMEA.Connected = True
+            Catch ex As Exception
+                MsgBox("Cannot open " & NMEA.Source & ": " & ex.Message, 16, "GPS")
+            End Try
+        Else
+            spPort = NmeaNewPort(NMEA.Source)
+            Try
+                spPort.Open()
+            Catch ex As Exception
+                spPort = Nothing
+                MsgBox("Cannot open " & NMEA.Source & ": " & ex.Message, 16, "GPS")
+                Exit Sub
+            End Try
+            NMEA.Connected = True
+            readThread = New Thread(AddressOf NmeaRead)
+            readThread.IsBackground = True
+            readThread.Start()
+        End If
+    End Sub
+
     Public Sub NmeaRead()
         Dim sNmea As String = ""
 
@@ -280,6 +311,48 @@ Module modNmea
             checksum = checksum Xor Convert.ToByte(sentence(i))
         Next i
         Return (sentence.Substring(sentence.IndexOf("*") + 1) = checksum.ToString("X2"))
+    End Function
+
+    '------------------------------------------------------
+    ' Use one sentence: show it, log it and take its fields into NMEA
+    Private Sub NmeaProcess(ByVal sNmea As String)
+        NMEA.Corrupt = Not NmeaValid(sNmea)
+        If NMEA.Corrupt Then Exit Sub
+        ' txtNMEA holds at most 3100 characters, so only the newest text is kept.
+        NMEA.Stream = NMEA.Stream & sNmea & vbCrLf
+        If NMEA.Stream.Length > 3100 Then NMEA.Stream = NMEA.Stream.Substring(NMEA.Stream.Length - 3100)
+        NmeaLog(sNmea)
+
+        Dim f() As String = sNmea.Substring(0, sNmea.IndexOf("*")).Split(","c)
+        Select Case f(0)
+            Case "$GPRMC" ' time, status, position, speed (knots), course, date
+                NMEA.OK = (f(2) = "A")
+                If NMEA.OK Then
+                    NMEA.Age = 0
+                    NMEA.dtTime = DateTime.ParseExact(f(9) & f(1).Substring(0, 6), "ddMMyyHHmmss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.AssumeUniversal Or Globalization.DateTimeStyles.AdjustToUniversal)
+                    NMEA.dLatitude = NmeaDeg(f(3), f(4))
+                    NMEA.dLongitude = NmeaDeg(f(5), f(6))
+                    ConvertDeg2Rad(NMEA.dLatitude, NMEA.dLongitude, NMEA.rLatitude, NMEA.rLongitude)
+                    NMEA.dSpeed = Val(f(7))
+                    If NMEA.dSpeed > 0 And f(8) <> "" Then NMEA.dCourse = Val(f(8))
+                    NmeaHistory()
+                End If
+            Case "$GPGGA" ' fix data: satellites used, altitude (m)
+                NMEA.Sats = Val(f(7))
+                NMEA.dHeight = Val(f(9))
+            Case "$GPGSA" ' dilution of precision
+                NMEA.Hdop = Val(f(16))
+            Case "$GPGSV" ' satellites in view
+                NMEA.SatsTot = Val(f(3))
+        End Select
+    End Sub
+
+    ' NMEA's ddmm.mmmm and hemisphere in the form that ConvertDeg2Rad takes: "5230.5000", "N"
+    ' gives "N052305000".
+    Private Function NmeaDeg(ByVal sValue As String, ByVal sHemisphere As String) As String
+        Dim dValue As Double = Val(sValue)
+        Dim iDeg As Integer = Int(dValue / 100)
+        Return String.Format("{0}{1:000}{2:000000}", sHemisphere, iDeg, Math.Round((dValue - iDeg * 100) * 10000))
     End Function
 
     ''' <summary>

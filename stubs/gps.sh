@@ -7,7 +7,7 @@ if [ "$1" = "--feed" ]; then
     while true; do
         while IFS= read -r line; do
             line=${line%$'\r'}
-            printf '%s\r\n' "$line"
+            printf '%s\r\n' "$line" 2>/dev/null || exit 0
             case $line in '$GPRMC'*) sleep 1 ;; esac
         done < "$2"
     done

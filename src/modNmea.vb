@@ -246,6 +246,7 @@ Module modNmea
             End Try
         Else
             While (NMEA.Connected)
+                sNmea = "" ' a timeout reads nothing, so the last sentence is not used again
                 Try
                     sNmea = spPort.ReadLine().Trim() ' read one line per sentence
                 Catch ex As System.TimeoutException

@@ -1,13 +1,18 @@
 Imports System.IO
 
 Public Class GpsTests
+    Implements IDisposable
+
+    ' The card keeps only the sample recording for the program.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        File.Delete("/Storage Card/rules.nmea")
+        File.Delete("/Storage Card/NMEA" & DateTime.Today.ToString("yyyyMMdd") & ".nmea")
+    End Sub
+
     <Fact>
     Public Sub ReplayShowsFixesAndStartsAgainAtTheEnd()
         Dim f As frmNav = MainForm()
-        If NMEA.Connected Then NmeaDisconnect()
-        f.tabPanel.SelectedIndex = 2
-        f.cbPorts.SelectedItem = "track.nmea"
-        f.btConnect.PerformClick()
+        Connect("track.nmea")
         Assert.True(NMEA.Connected)
         NmeaRead()
         NmeaRead()
@@ -31,19 +36,14 @@ Public Class GpsTests
     <Fact>
     Public Sub LiveGpsOnSerialPortGivesFixesAndLog()
         Dim sLog As String = "/Storage Card/NMEA" & DateTime.Today.ToString("yyyyMMdd") & ".nmea"
-        File.Delete(sLog)
         Dim gps As Process = Process.Start("bash", "'" & Stubs & "/gps.sh'")
         Try
             For i As Integer = 1 To 50
                 If File.Exists("/dev/ttyUSB0") Then Exit For
                 Threading.Thread.Sleep(100)
             Next
-            MainForm()
-            If NMEA.Connected Then NmeaDisconnect()
             NMEA.OK = False
-            SIMULATE = False
-            NMEA.Source = "/dev/ttyUSB0"
-            NmeaConnect()
+            Connect("/dev/ttyUSB0")
             Assert.True(NMEA.Connected)
             For i As Integer = 1 To 50
                 If NMEA.OK Then Exit For
@@ -51,9 +51,17 @@ Public Class GpsTests
             Next
             Assert.True(NMEA.OK)
             Assert.StartsWith("N05158", NMEA.dLatitude)
+            ' Past the pauses between the fixes, where a read times out.
+            Dim dtFirst As DateTime = NMEA.dtTime
+            For i As Integer = 1 To 50
+                If NMEA.dtTime >= dtFirst.AddSeconds(2) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
             NmeaDisconnect()
             Assert.False(NMEA.Connected)
-            Assert.Contains("$GPRMC,", File.ReadAllText(sLog))
+            Dim fixes As String() = File.ReadAllLines(sLog).Where(Function(l) l.StartsWith("$GPRMC,")).ToArray()
+            Assert.True(fixes.Length >= 3)
+            Assert.Equal(fixes.Distinct(), fixes)
         Finally
             Process.Start("kill", gps.Id.ToString()).WaitForExit()
         End Try
@@ -65,7 +73,7 @@ Public Class GpsTests
             "$GPRMC,120000.00,A,3352.1234,S,15112.5000,W,5.0,270.0,010126,,,A*56",
             "$GPRMC,120001.00,A,3353.0000,S,15112.5000,W,5.0,270.0,010126,,,A*00",
             "$GPRMC,120002.00,V,,,,,,,010126,,,N*78"})
-        Replay("rules.nmea")
+        Connect("rules.nmea")
         NmeaRead()
     End Sub
 

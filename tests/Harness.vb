@@ -12,13 +12,15 @@ Module Harness
         Return f
     End Function
 
-    ' Replays a recording on the storage card, as Connect does with a recording chosen.
-    Sub Replay(ByVal sRecording As String)
-        MainForm()
+    ' Chooses a source on the NMEA tab and presses Connect; the list holds what was there at the
+    ' start, so a source made later is listed first.
+    Sub Connect(ByVal sSource As String)
+        Dim f As frmNav = MainForm()
         If NMEA.Connected Then NmeaDisconnect()
-        SIMULATE = True
-        NMEA.Source = sRecording
-        NmeaConnect()
+        If Not f.cbPorts.Items.Contains(sSource) Then f.cbPorts.Items.Add(sSource)
+        f.tabPanel.SelectedIndex = 2
+        f.cbPorts.SelectedItem = sSource
+        f.btConnect.PerformClick()
     End Sub
 
     ' Loads a trip, as the Trip tab's Open does with the file chosen in its dialog.

@@ -7,7 +7,7 @@ Public Class TripTests
     Private Function OpenSampleAtStart() As frmNav
         Dim f As frmNav = MainForm()
         AppInit()
-        Replay("track.nmea")
+        Connect("track.nmea")
         NmeaRead()
         OpenTrip(SampleTrip)
         Return f

@@ -179,7 +179,7 @@ Module modNmea
         If SIMULATE Then
             Try
                 srNmeaSim = File.OpenText(NMEA.StorageCardName + "\" + NMEA.Source.Trim())
-                sSimStamp = ""
+                sSimStamp = "" ' the replay starts with its first fix
                 NMEA.Connected = True
             Catch ex As Exception
                 MsgBox("Cannot open " & NMEA.Source & ": " & ex.Message, 16, "GPS")

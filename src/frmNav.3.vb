@@ -150,7 +150,8 @@ Partial Public Class frmNav
                 spt = line.Split("="c)
                 Select Case LCase(spt(0).Trim)
                     Case "port" 'port
-                        If spt(1).Trim <> "" Then
+                        ' A port that is gone keeps the default (Mono would select nothing).
+                        If Me.cbPorts.Items.Contains(spt(1).Trim) Then
                             Me.cbPorts.SelectedItem = spt(1).Trim
                         End If
                     Case "units" 'units

@@ -12,6 +12,9 @@ Public Class PrefTests
         Trip.CurWpDTG = 10
         f.DisplayUpdate()
         Assert.Equal("18.52", f.lblDTG.Text)
+        ' A GPS that is gone at the next start.
+        f.cbPorts.Items.Add("/dev/ttyUSB9")
+        f.cbPorts.SelectedItem = "/dev/ttyUSB9"
 
         ' Quit answers its question with the default button, Yes.
         Dim answer As New Threading.Thread(Sub()
@@ -30,6 +33,7 @@ Public Class PrefTests
             f = MainForm()
             Assert.True(f.rbUnitsKM.Checked)
             Assert.Equal("Dark Blue", f.cbColorBack.SelectedItem)
+            Assert.Equal(1, f.cbPorts.SelectedIndex)
         Finally
             File.Delete(Path.ChangeExtension(GetType(frmNav).Assembly.Location, ".ini"))
             MainForm().rbUnitsNM.Checked = True

@@ -21,7 +21,7 @@ Partial Public Class frmNav
         Try
             'gets list of .nmea files in storage card (if exists)
             FindStorageCard()
-            ' Only the file name after the last backslash is listed. Any error here leaves just
+            ' Only the file name is listed. Any error here leaves just
             ' the serial ports.
             dirs = Directory.GetFiles(NMEA.StorageCardName, "*.nmea")
             For Each d In dirs

@@ -173,10 +173,13 @@ Module modNav
 
                     ConvertDeg2Rad(Waypoint(i).dLatitude, Waypoint(i).dLongitude, Waypoint(i).rLatitude, Waypoint(i).rLongitude)
                     TripPlan(i).WpIndex = i
+                    sRead = ""
                 End If
             Loop
 
         Catch ex As Exception
+            ' A line that failed while it was read into its waypoint does not count.
+            If sRead <> "" Then i -= 1
             MessageBox.Show("Cannot read file from disk. Original error: " & ex.Message)
         Finally
             If Not tr Is Nothing Then tr.Close()

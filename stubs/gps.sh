@@ -9,9 +9,12 @@ if [ "$1" = "--feed" ]; then
             line=${line%$'\r'}
             printf '%s\r\n' "$line" 2>/dev/null || exit 0
             case $line in '$GPRMC'*) sleep 1 ;; esac
-        done < "$2"
+        done < "$GPS_RECORDING"
     done
 fi
 here=$(cd "$(dirname "$0")" && pwd)
+# The recording reaches the feeder in the environment, so that a path with spaces stays whole.
+export GPS_RECORDING=${1:-$here/track.nmea}
+[ -f "$GPS_RECORDING" ] && [ -r "$GPS_RECORDING" ] || { echo "gps.sh: cannot read $GPS_RECORDING" >&2; exit 1; }
 exec socat pty,link="${GPS_DEVICE:-/dev/ttyUSB0}",raw,echo=0,mode=666 \
-    SYSTEM:"exec '$here/gps.sh' --feed '${1:-$here/track.nmea}'"
+    SYSTEM:"exec '$here/gps.sh' --feed"

@@ -60,20 +60,7 @@ Public Class EditTests
     <Fact>
     Public Sub AddedWaypointIsCheckedAndSaved()
         Dim t As frmTrip = EditSample()
-        ' The dialog is modal: it is filled in on its own message loop, from another thread.
-        Dim user As New Threading.Thread(Sub()
-                                             For i As Integer = 1 To 100
-                                                 Threading.Thread.Sleep(100)
-                                                 Dim w As frmWaypoint = Application.OpenForms.OfType(Of frmWaypoint)().FirstOrDefault()
-                                                 If w IsNot Nothing Then
-                                                     w.Invoke(Sub() FillIn(w))
-                                                     Exit For
-                                                 End If
-                                             Next
-                                         End Sub)
-        user.Start()
-        t.btAdd.PerformClick()
-        user.Join()
+        OnDialog(Sub() t.btAdd.PerformClick(), Sub(w) FillIn(w))
         Assert.Equal("Corner 1", sLoaded)
         Assert.False(bLetterTaken)
         Assert.True(bDotTaken)

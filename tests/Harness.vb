@@ -29,6 +29,25 @@ Module Harness
         TripLoad()
     End Sub
 
+    ' Does what a user does on the modal dialog that a step opens: on the dialog's own message
+    ' loop, from another thread.
+    Sub OnDialog(ByVal stepOpening As Action, ByVal user As Action(Of Form))
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim answer As New Threading.Thread(Sub()
+                                               For i As Integer = 1 To 100
+                                                   Threading.Thread.Sleep(100)
+                                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(d) Not before.Contains(d))
+                                                   If dialog IsNot Nothing Then
+                                                       dialog.Invoke(Sub() user(dialog))
+                                                       Exit For
+                                                   End If
+                                               Next
+                                           End Sub)
+        answer.Start()
+        stepOpening()
+        answer.Join()
+    End Sub
+
     Sub Handle(ByVal target As Object, ByVal sMethod As String, ByVal ParamArray args() As Object)
         target.GetType().GetMethod(sMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
     End Sub

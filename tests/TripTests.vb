@@ -112,6 +112,20 @@ Public Class TripTests
     End Sub
 
     <Fact>
+    Public Sub LineThatCannotBeReadIsNoWaypoint()
+        FixAt(0, 0)
+        Dim sFile As String = TripFile("N0001.000,E00000.000", "N0002.000,E00000.000", "N0003", "N0004.000,E00000.000")
+        Dim sShown As String = ""
+        OnDialog(Sub() OpenTrip(sFile), Sub(d)
+                                            sShown = d.GetType().Name
+                                            d.AcceptButton.PerformClick()
+                                        End Sub)
+        Assert.Equal("MessageBoxForm", sShown)
+        Assert.Equal(2, Trip.Waypoints)
+        Assert.Equal(2, Trip.TotalMiles, 3)
+    End Sub
+
+    <Fact>
     Public Sub ReverseOddNumberOfWaypoints()
         FixAt(0, 0)
         OpenTrip(TripFile("N0001.000,E00001.000", "N0002.000,E00002.000", "N0003.000,E00003.000"))

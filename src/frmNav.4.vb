@@ -194,17 +194,21 @@ Partial Public Class frmNav
 
 
     Private Sub tabNav_MouseUp(ByVal sender As Object, _
-       ByVal e As MouseEventArgs) Handles tabNav.MouseUp, picBattery.MouseUp
+       ByVal e As MouseEventArgs) Handles tabNav.MouseUp, picBattery.MouseUp, lblWaypoint.MouseUp, _
+       lbllCTS.MouseUp, lblCTS.MouseUp, lbllDTG.MouseUp, lblDTG.MouseUp, lbllXTE.MouseUp, lblXTE.MouseUp, _
+       lbllTTG.MouseUp, lblTTG.MouseUp, lblLat.MouseUp, lblLon.MouseUp, lblgBatt.MouseUp, lblgSats.MouseUp
         ' Tap zones: in the top 40 px the left half goes back a waypoint and the right half goes
         ' forward. The band from 40 to 140 toggles the VMG panel, below 200 toggles pnlNav2, and
-        ' 140 to 200 does nothing.
-        If e.Y < 40 * Height320 Then ' top band
-            If e.X < 120 * Width240 Then WaypointGoPrevious() Else WaypointGoNext()
-        ElseIf e.Y < 140 * Height320 Then ' center band
+        ' 140 to 200 does nothing. A label takes the tap itself, so the point is taken into
+        ' tabNav's coordinates.
+        Dim p As Point = tabNav.PointToClient(sender.PointToScreen(e.Location))
+        If p.Y < 40 * Height320 Then ' top band
+            If p.X < 120 * Width240 Then WaypointGoPrevious() Else WaypointGoNext()
+        ElseIf p.Y < 140 * Height320 Then ' center band
             ' The second "=" is a comparison, so this line toggles the panel: it becomes visible
             ' when it was hidden and hidden when it was shown.
             pnlNavVMG.Visible = pnlNavVMG.Visible = False
-        ElseIf e.Y > 200 * Height320 Then ' low band
+        ElseIf p.Y > 200 * Height320 Then ' low band
             pnlNav2.Visible = pnlNav2.Visible = False
         End If
     End Sub
@@ -305,11 +309,13 @@ Partial Public Class frmNav
         End If
     End Sub
 
-    Private Sub pnlNav2_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pnlNav2.MouseUp
+    Private Sub pnlNav2_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pnlNav2.MouseUp, _
+        lbllHeight.MouseUp, lblHeight.MouseUp, lbllHDOP.MouseUp, lblHDOP.MouseUp
         pnlNav2.Visible = False
     End Sub
 
-    Private Sub pnlNavVMG_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pnlNavVMG.MouseUp
+    Private Sub pnlNavVMG_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pnlNavVMG.MouseUp, _
+        lbllVMG.MouseUp, lblVMG.MouseUp
         pnlNavVMG.Visible = False
     End Sub
 

@@ -80,9 +80,17 @@ Public Class TripTests
         Handle(f, "tabNav_MouseUp", f.tabNav, New MouseEventArgs(MouseButtons.Left, 1, 200, 5, 0))
         Handle(f, "tabNav_MouseUp", f.tabNav, New MouseEventArgs(MouseButtons.Left, 1, 200, 5, 0))
         Assert.Equal(4, Trip.CurWP)
-        Handle(f, "tabNav_MouseUp", f.tabNav, New MouseEventArgs(MouseButtons.Left, 1, 20, 5, 0))
+        ' A label takes the tap itself and hands it on; lblWaypoint reaches past both sides.
+        Handle(f.lblWaypoint, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 20 - f.lblWaypoint.Left, 5, 0))
         f.DisplayUpdate()
         Assert.EndsWith("Corner 3", f.lblWaypoint.Text)
+        ' Figures in the low band show Height/HDOP, in the centre band VMG; their own hide them.
+        For Each tap As KeyValuePair(Of Label, Panel) In {New KeyValuePair(Of Label, Panel)(f.lblLat, f.pnlNav2), New KeyValuePair(Of Label, Panel)(f.lblTTG, f.pnlNavVMG)}
+            Handle(tap.Key, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Assert.True(tap.Value.Visible)
+            Handle(tap.Value.Controls(0), "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Assert.False(tap.Value.Visible)
+        Next
         NmeaDisconnect()
     End Sub
 

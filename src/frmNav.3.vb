@@ -31,7 +31,8 @@ Partial Public Class frmNav
             'ignore if no files found
         End Try
         'apply defaults
-        Me.cbPorts.SelectedIndex = 1
+        ' The second source, or the only one there is.
+        Me.cbPorts.SelectedIndex = Math.Min(1, Me.cbPorts.Items.Count - 1)
         Dim asm As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
         Dim asmt As AssemblyTitleAttribute = CType(asm.GetCustomAttributes(GetType(AssemblyTitleAttribute), False)(0), AssemblyTitleAttribute)
         Dim asmn As AssemblyName = asm.GetName()
@@ -127,7 +128,7 @@ Partial Public Class frmNav
     End Sub
 
     Private Sub PrefLoad()
-        Me.cbPorts.SelectedIndex = 1
+        Me.cbPorts.SelectedIndex = Math.Min(1, Me.cbPorts.Items.Count - 1)
         Me.rbUnitsNM.Checked = True
         Me.cbColorBack.SelectedItem = "Black"
         Me.cbColorGpsGood.SelectedItem = "Green"
@@ -138,10 +139,11 @@ Partial Public Class frmNav
         Me.cbColorXTE.SelectedItem = "Red"
         ' Defaults are set above so the file only overrides the keys it contains. Any exception
         ' ends reading, but settings already applied stay.
+        Dim f As StreamReader = Nothing
         Try
             ' The settings file sits beside the executable, with ".exe" replaced by ".ini"
             ' wherever it occurs in the path.
-            Dim f As StreamReader = New StreamReader(System.Reflection.Assembly.GetExecutingAssembly().Location.Replace(".exe", ".ini"))
+            f = New StreamReader(System.Reflection.Assembly.GetExecutingAssembly().Location.Replace(".exe", ".ini"))
             Dim line As String
             Dim spt() As String
             While Not f.EndOfStream
@@ -191,9 +193,10 @@ Partial Public Class frmNav
                 End Select
 
             End While
-            f.Close()
         Catch ex As Exception
             'ignore if missing or error reading file
+        Finally
+            If Not f Is Nothing Then f.Close()
         End Try
     End Sub
 

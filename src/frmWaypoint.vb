@@ -6,6 +6,8 @@ Public Class frmWaypoint
 
     Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
 
+        ' A coordinate left red by its LostFocus check is out of range and not in the packed form.
+        If txtLatDeg.ForeColor = Color.Red Or txtLatMin.ForeColor = Color.Red Or txtLonDeg.ForeColor = Color.Red Or txtLonMin.ForeColor = Color.Red Then Exit Sub
         CursorWait(True)
         InputPanel.Enabled = False
 
@@ -60,7 +62,8 @@ Public Class frmWaypoint
 
     Private Sub frmWaypoint_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If frmTrip.lstPoints.Items.Count > 0 Then
+        ' With no row selected the fields take the defaults, as for an empty list.
+        If frmTrip.lstPoints.SelectedIndex >= 0 Then
 
             Dim iCnt As Integer
             Dim sDummy As String

@@ -30,7 +30,7 @@ Public Class EditTests
 
     ' What the Add dialog showed while it was open.
     Private sLoaded As String
-    Private bLetterTaken, bDotTaken As Boolean
+    Private bLetterTaken, bDotTaken, bStayedOpen As Boolean
     Private colours As New List(Of Color)
 
     ' Types into the Add dialog as a user would, leaving the fields, then presses its OK.
@@ -44,8 +44,14 @@ Public Class EditTests
             Handle(w, "TextBoxDecimalNumbersOnly_KeyPress", w.txtLatMin, dot)
             bDotTaken = Not dot.Handled
 
-            For Each sEntry As String In {"txtLatDeg=90", "txtLonDeg=180", "txtLonMin=60",
+            For Each sEntry As String In {"txtLatDeg=90", "txtLonDeg=180", "btOK", "txtLonMin=60",
                                           "txtNr=7", "txtLatDeg=52", "txtLatMin=30.5", "txtLonDeg=4", "txtLonMin=30.125"}
+                If sEntry = "btOK" Then
+                    ' OK with a field still red adds nothing.
+                    w.btOK.PerformClick()
+                    bStayedOpen = w.Visible
+                    Continue For
+                End If
                 Dim txt As TextBox = w.Controls.Find(sEntry.Split("="c)(0), True)(0)
                 txt.Text = sEntry.Split("="c)(1)
                 Handle(w, txt.Name & "_LostFocus", txt, EventArgs.Empty)
@@ -66,10 +72,19 @@ Public Class EditTests
         Assert.True(bDotTaken)
         Assert.Equal({Color.Red, Color.Red, Color.Red}, colours.Take(3))
         Assert.Equal(Color.Black, colours.Last)
+        Assert.True(bStayedOpen)
         Assert.Equal("007 N5230500 E00430125 Buoy", t.lstPoints.Items(0))
+        ' With no row selected the dialog starts from the defaults and adds at the end.
+        t.lstPoints.SelectedIndex = -1
+        OnDialog(Sub() t.btAdd.PerformClick(), Sub(w As frmWaypoint)
+                                                  sLoaded = w.txtNr.Text
+                                                  w.btOK.PerformClick()
+                                              End Sub)
+        Assert.Equal("001", sLoaded)
+        Assert.Equal("001 N0000000 E00000000 ", t.lstPoints.Items(5))
 
         t.btOK.PerformClick()
-        Assert.Equal(5, Trip.Waypoints)
+        Assert.Equal(6, Trip.Waypoints)
         Assert.Equal("Buoy", Waypoint(1).Description)
         Assert.Equal("N052305000", Waypoint(1).dLatitude)
         Assert.Equal("E004301250", Waypoint(1).dLongitude)

@@ -14,4 +14,18 @@ Public Class StartTests
         f.DisplayUpdate()
         Assert.True(f.lblgBatt.Height > 0)
     End Sub
+
+    <Fact>
+    Public Sub OnlySourceIsChosen()
+        ' A device with one serial port and no recordings on its card.
+        Dim f As frmNav = MainForm()
+        f.cbPorts.Items.Clear()
+        f.cbPorts.Items.Add("/dev/ttyUSB0")
+        Try
+            Handle(f, "PrefLoad")
+            Assert.Equal("/dev/ttyUSB0", NMEA.Source)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class

@@ -189,8 +189,8 @@ Public Class frmTrip
             If lstPoints.SelectedIndex = 0 Then btUp.Enabled = False Else btUp.Enabled = True
             If lstPoints.SelectedIndex = (lstPoints.Items.Count - 1) Then btDown.Enabled = False Else btDown.Enabled = True
         End If
-        ' The limit of 300 is checked against Trip.Waypoints and not against the list count.
-        If Trip.Waypoints >= 300 Then
+        ' The limit is checked against Trip.Waypoints and not against the list count.
+        If Trip.Waypoints >= MAXWAYPOINTS Then
             btAdd.Enabled = False
         Else
             btAdd.Enabled = True

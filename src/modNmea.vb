@@ -9,9 +9,9 @@ Module modNmea
         Dim rLongitude As Double
     End Structure
     ''' <summary>
-    ''' Declared 0..30, but only 1..MAXHIST is used as the ring; slot 0 stays unused.
+    ''' Declared 0..MAXHIST, but only 1..MAXHIST is used as the ring; slot 0 stays unused.
     ''' </summary>
-    Public HistoryAvg(30) As structHistoryAvg
+    Public HistoryAvg(MAXHIST) As structHistoryAvg
 
     Public Const MAXHIST As Integer = 30
 
@@ -182,7 +182,7 @@ Module modNmea
                 sSimStamp = "" ' the replay starts with its first fix
                 NMEA.Connected = True
             Catch ex As Exception
-                MsgBox("Cannot open " & NMEA.Source & ": " & ex.Message, 16, "GPS")
+                MsgBox("Cannot open " & NMEA.Source & ": " & ex.Message, MsgBoxStyle.Critical, "GPS")
             End Try
         Else
             spPort = NmeaNewPort(NMEA.Source)
@@ -190,7 +190,7 @@ Module modNmea
                 spPort.Open()
             Catch ex As Exception
                 spPort = Nothing
-                MsgBox("Cannot open " & NMEA.Source & ": " & ex.Message, 16, "GPS")
+                MsgBox("Cannot open " & NMEA.Source & ": " & ex.Message, MsgBoxStyle.Critical, "GPS")
                 Exit Sub
             End Try
             NMEA.Connected = True
@@ -260,12 +260,11 @@ Module modNmea
                     NmeaReconnect()
 
                     If Not spPort.IsOpen Then
-                        ' Clearing Connected ends the read loop. 16 is the critical-icon message
-                        ' box style.
+                        ' Clearing Connected ends the read loop.
                         NMEA.Connected = False
                         NMEA.OK = False
                         spPort = Nothing          ' reset port
-                        MsgBox("GPS Disconnected !", 16, "GPS")
+                        MsgBox("GPS Disconnected !", MsgBoxStyle.Critical, "GPS")
                     Else
                         NMEA.OK = True
                     End If

@@ -35,13 +35,12 @@ Partial Public Class frmNav
         Me.cbPorts.SelectedIndex = Math.Min(1, Me.cbPorts.Items.Count - 1)
         Dim asm As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
         Dim asmt As AssemblyTitleAttribute = CType(asm.GetCustomAttributes(GetType(AssemblyTitleAttribute), False)(0), AssemblyTitleAttribute)
-        Dim asmn As AssemblyName = asm.GetName()
-        Dim asmv As Version = asmn.Version
-        Me.lblAsmName.Text = asmt.Title.ToString & "   v" & asmv.Major & "." & asmv.Minor & "." & asmv.Build
+        Dim asmv As Version = asm.GetName().Version
+        Me.lblAsmName.Text = asmt.Title & "   v" & asmv.Major & "." & asmv.Minor & "." & asmv.Build
         Dim asmc As AssemblyCopyrightAttribute = CType(asm.GetCustomAttributes(GetType(AssemblyCopyrightAttribute), False)(0), AssemblyCopyrightAttribute)
-        Me.lblAsmCopyright.Text = asmc.Copyright.ToString
+        Me.lblAsmCopyright.Text = asmc.Copyright
         Dim asmcm As AssemblyCompanyAttribute = CType(asm.GetCustomAttributes(GetType(AssemblyCompanyAttribute), False)(0), AssemblyCompanyAttribute)
-        Me.lblAsmCompany.Text = asmcm.Company.ToString
+        Me.lblAsmCompany.Text = asmcm.Company
 
         pnlNav2.Visible = False
         Me.pnlNavVMG.Visible = False
@@ -106,15 +105,13 @@ Partial Public Class frmNav
         CursorWait(False)
     End Sub
 
-    Private Sub RescaleControl(ByVal rsc As Control)
-        Dim ctrl As Control = rsc
-        If TypeOf rsc Is Label And HeightRatio < 1 Then
+    Private Sub RescaleControl(ByVal ctrl As Control)
+        If TypeOf ctrl Is Label And HeightRatio < 1 Then
             ' Fonts only shrink, never grow, and Int truncates: 10pt at ratio 0.85 becomes 8pt.
             ctrl.Font = New Drawing.Font("Tahoma", Int(ctrl.Font.Size * HeightRatio), FontStyle.Regular)
         End If
         ctrl.Height = ctrl.Height * HeightRatio
         ctrl.Top = ctrl.Top * HeightRatio
-        ctrl = Nothing
     End Sub
 
     Private Sub frmNav_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

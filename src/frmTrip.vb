@@ -137,7 +137,6 @@ Public Class frmTrip
             Dim fs As StreamWriter
             Dim i As Integer
             Dim j As Integer
-            Dim l As Integer
             CursorWait(True)
             If lstPoints.Items.Count > 0 Then
                 'There must be at least ONE waypoint in the list
@@ -153,12 +152,11 @@ Public Class frmTrip
                             Exit For
                         End If
                     Next
-                    l = i
                     ' Copies character 0 and characters 2 to 5 of the latitude, then adds "."
                     ' before the rest from character 6 on.
-                    fs.WriteLine(Waypoint(l).Group & "," & Waypoint(l).Chart & "," & Waypoint(l).Nr & "," & Waypoint(l).dLatitude.Substring(0, 1) & Waypoint(l).dLatitude.Substring(2, 4) & "." & Waypoint(l).dLatitude.Substring(6) & _
-                                 "," & Waypoint(l).dLongitude.Substring(0, 6) & "." & Waypoint(l).dLongitude.Substring(6) & _
-                                "," & Waypoint(l).Description)
+                    fs.WriteLine(Waypoint(i).Group & "," & Waypoint(i).Chart & "," & Waypoint(i).Nr & "," & Waypoint(i).dLatitude.Substring(0, 1) & Waypoint(i).dLatitude.Substring(2, 4) & "." & Waypoint(i).dLatitude.Substring(6) & _
+                                 "," & Waypoint(i).dLongitude.Substring(0, 6) & "." & Waypoint(i).dLongitude.Substring(6) & _
+                                "," & Waypoint(i).Description)
                 Next j
                 fs.Flush()
                 fs.Close()

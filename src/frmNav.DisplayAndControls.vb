@@ -179,10 +179,10 @@ Partial Public Class frmNav
 
 
 #Region " Trap keys "
-    Protected Overrides Sub OnKeyDown(ByVal keyg As KeyEventArgs)
+    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
         ' The Up and Down keys step through waypoints only on the Navigator tab.
         If tabPanel.SelectedIndex = 0 Then
-            Select Case keyg.KeyData
+            Select Case e.KeyData
                 Case Keys.Down
                     WaypointGoNext()
                 Case Keys.Up

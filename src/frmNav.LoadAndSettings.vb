@@ -12,10 +12,10 @@ Partial Public Class frmNav
         Me.SuspendLayout()
         'get serial ports on device
         Dim ports As String() = System.IO.Ports.SerialPort.GetPortNames()
-        Dim fn As String
-        For Each fn In ports
-            Me.cbPorts.Items.Add(fn)
-        Next fn
+        Dim port As String
+        For Each port In ports
+            Me.cbPorts.Items.Add(port)
+        Next port
         Dim dirs As String()
         Dim d As String
         Try
@@ -230,7 +230,7 @@ Partial Public Class frmNav
 
     Private Sub timDisplay_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timDisplay.Tick
         ' Static, so the countdown survives between ticks.
-        Static b As Integer = 0
+        Static iSkipTicks As Integer = 0
         If NMEA.Connected Then
             If SIMULATE Then
                 NmeaRead()
@@ -240,13 +240,13 @@ Partial Public Class frmNav
         ' Rates below 3 redraw on every tick and leave the countdown untouched.
         If Me.tbSimRate.Value < 3 Then
             DisplayUpdate()
-        ElseIf b <= 0 Then
+        ElseIf iSkipTicks <= 0 Then
             DisplayUpdate()
             ' Countdown of ticks to skip before the next redraw. At rate 3 it is 3^1 = 3 ticks, at
             ' rate 4 it is 4^2 = 16, so higher rates redraw far less often.
-            b = CInt(Math.Pow(Me.tbSimRate.Value, Me.tbSimRate.Value - 2))
+            iSkipTicks = CInt(Math.Pow(Me.tbSimRate.Value, Me.tbSimRate.Value - 2))
         Else
-            b -= 1
+            iSkipTicks -= 1
             ' Age is counted up on each skipped tick, so it keeps growing while the display is
             ' held.
             NMEA.Age += 1

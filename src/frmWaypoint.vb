@@ -66,19 +66,19 @@ Public Class frmWaypoint
         If frmTrip.lstPoints.SelectedIndex >= 0 Then
 
             Dim iCnt As Integer
-            Dim sDummy As String
+            Dim sItem As String
 
             Dim iPoint As Integer = frmTrip.lstPoints.SelectedIndex
             ' The list position need not match the array index, because an inserted line lands
             ' before the selection while the array only appends. The point is therefore found by
             ' comparing the rebuilt text.
             For iCnt = 1 To Trip.Waypoints
-                sDummy = Waypoint(iCnt).Nr + " " + _
-                          Waypoint(iCnt).dLatitude.Substring(0, 1) + _
-                          Waypoint(iCnt).dLatitude.Substring(2, 7) + " " + _
-                          Waypoint(iCnt).dLongitude.Substring(0, 9) + " " + _
-                          Waypoint(iCnt).Description
-                If frmTrip.lstPoints.Items.Item(iPoint) = sDummy Then Exit For
+                sItem = Waypoint(iCnt).Nr + " " + _
+                         Waypoint(iCnt).dLatitude.Substring(0, 1) + _
+                         Waypoint(iCnt).dLatitude.Substring(2, 7) + " " + _
+                         Waypoint(iCnt).dLongitude.Substring(0, 9) + " " + _
+                         Waypoint(iCnt).Description
+                If frmTrip.lstPoints.Items.Item(iPoint) = sItem Then Exit For
             Next
 
             txtGroup.Text = Waypoint(iCnt).Group

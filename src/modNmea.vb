@@ -208,7 +208,7 @@ Module modNmea
         Dim ch As Char
 
         If SIMULATE Then
-            Dim sNote As String = ""
+            Dim sStamp As String = ""
 
             Try
                 ' At the end of the recorded file it is reopened from the start, so the replay
@@ -236,12 +236,12 @@ Module modNmea
                         End While
                         sNmea = sNmea.Substring(0, pos + 1)
                         NmeaProcess(sNmea)
-                        sNote = sNmea.Substring(0, 13) ' reading minutes
+                        sStamp = sNmea.Substring(0, 13) ' sentence name and time
                     End If
 
-                Loop Until (srNmeaSim.EndOfStream Or (sNmea.StartsWith("$GPRMC") And sSimStamp <> sNote))
+                Loop Until (srNmeaSim.EndOfStream Or (sNmea.StartsWith("$GPRMC") And sSimStamp <> sStamp))
 
-                sSimStamp = sNote
+                sSimStamp = sStamp
             Catch ex As Exception
             End Try
         Else
@@ -526,7 +526,7 @@ Module modNmea
                 Dim ulFreeBytesAvailableToCaller As ULong
                 Dim ulTotalNumberOfBytes As ULong
                 Dim ulTotalNumberOfFreeBytes As ULong
-                Dim ulFreeBytesTotal As Long = 0
+                Dim lBestTotalBytes As Long = 0
 
 
                 For Each sCard As String In aDirectories
@@ -536,9 +536,9 @@ Module modNmea
                     ' A card becomes the pick if its total bytes exceed the best so far and its
                     ' name contains neither IPAQ nor BUILT. A name containing CARD or SD wins at
                     ' any size. Later matches win, and the winner's size becomes the new bar.
-                    If bDiskFreeOK AndAlso (((ulTotalNumberOfBytes > ulFreeBytesTotal) And Not sCard.ToUpper.Contains("IPAQ") And Not sCard.ToUpper.Contains("BUILT")) Or sCard.ToUpper.Contains("CARD") Or sCard.ToUpper.Contains("SD")) Then
+                    If bDiskFreeOK AndAlso (((ulTotalNumberOfBytes > lBestTotalBytes) And Not sCard.ToUpper.Contains("IPAQ") And Not sCard.ToUpper.Contains("BUILT")) Or sCard.ToUpper.Contains("CARD") Or sCard.ToUpper.Contains("SD")) Then
                         sCardName = sCard
-                        ulFreeBytesTotal = CLng(ulTotalNumberOfBytes)
+                        lBestTotalBytes = CLng(ulTotalNumberOfBytes)
                     End If
                 Next
 
@@ -557,11 +557,11 @@ Module modNmea
     ''' </summary>
     Public Function ConvertDeg2Disp(ByVal LenBr As String)
         If LenBr <> "" Then
-            Dim Len As String = "{0,3:0}°{1,2:00}.{2,3:00}' {3,1}"
+            Dim sFormat As String = "{0,3:0}°{1,2:00}.{2,3:00}' {3,1}"
             Dim BrDeg As Double = Val(LenBr.Substring(1, 3))       ' Degrees
             Dim Brms As String = LenBr.Substring(4, 2)
             Dim Brdps As String = LenBr.Substring(6, 3)
-            Return (String.Format(Len, BrDeg, Brms, Brdps, LenBr.Substring(0, 1)))
+            Return (String.Format(sFormat, BrDeg, Brms, Brdps, LenBr.Substring(0, 1)))
         Else
             Return "---°--.---' -"
         End If
